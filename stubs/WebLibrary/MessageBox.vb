@@ -1,0 +1,25 @@
+' Stand-in for the maker's web library (Pelravia.WebLibrary), which is not to be had:
+' shows a message to the user as a browser alert when the page being processed renders.
+Imports System.Web
+Imports System.Web.UI
+
+Namespace Pelravia.WebLibrary
+
+    Public NotInheritable Class MessageBox
+
+        Public Enum eMessageType
+            Information
+            Warning
+        End Enum
+
+        ''' <summary>
+        ''' Registers the message as a startup script of the current page. Several calls in one
+        ''' request each get their own script, shown in the order of the calls.
+        ''' </summary>
+        Public Shared Sub Show(ByVal message As String, Optional ByVal messageType As eMessageType = eMessageType.Information)
+            Dim page As Page = CType(HttpContext.Current.Handler, Page)
+            page.ClientScript.RegisterStartupScript(GetType(MessageBox), Guid.NewGuid().ToString(), "alert(" & HttpUtility.JavaScriptStringEncode(message, True) & ");", True)
+        End Sub
+
+    End Class
+End Namespace
