@@ -50,6 +50,24 @@ Public Class ListenerWorkerRequest
         context.Request.InputStream.CopyTo(body)
     End Sub
 
+    ' The whole path names the file: SimpleWorkerRequest would take all after its first folder as
+    ' path info.
+    Public Overrides Function GetUriPath() As String
+        Return context.Request.Url.AbsolutePath
+    End Function
+
+    Public Overrides Function GetFilePath() As String
+        Return GetUriPath()
+    End Function
+
+    Public Overrides Function GetPathInfo() As String
+        Return String.Empty
+    End Function
+
+    Public Overrides Function GetFilePathTranslated() As String
+        Return Path.Combine(GetAppPathTranslated(), GetUriPath().TrimStart("/"c))
+    End Function
+
     Public Overrides Function GetHttpVerbName() As String
         Return context.Request.HttpMethod
     End Function
