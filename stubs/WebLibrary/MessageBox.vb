@@ -14,7 +14,8 @@ Namespace Pelravia.WebLibrary
 
         ''' <summary>
         ''' Registers the message as a startup script of the current page. Several calls in one
-        ''' request each get their own script, shown in the order of the calls.
+        ''' request each get their own script, shown in the order of the calls. An alert looks the
+        ''' same for either message type.
         ''' </summary>
         Public Shared Sub Show(ByVal message As String, Optional ByVal messageType As eMessageType = eMessageType.Information)
             Dim page As Page = CType(HttpContext.Current.Handler, Page)
