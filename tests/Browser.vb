@@ -2,7 +2,6 @@ Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text.RegularExpressions
-Imports Xunit
 
 ''' <summary>The web server stand-in serving src/ on a free loopback port, with data of its own.</summary>
 Public Class Server

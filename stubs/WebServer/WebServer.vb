@@ -64,10 +64,6 @@ Public Class ListenerWorkerRequest
         Return String.Empty
     End Function
 
-    Public Overrides Function GetFilePathTranslated() As String
-        Return Path.Combine(GetAppPathTranslated(), GetUriPath().TrimStart("/"c))
-    End Function
-
     Public Overrides Function GetHttpVerbName() As String
         Return context.Request.HttpMethod
     End Function
