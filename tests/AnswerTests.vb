@@ -50,7 +50,7 @@ Public Class AnswerTests
         Dim first As String = browser.Open("?id=101")
         Dim second As String = browser.Open("?id=101")
         browser.Press(first, "uxSave", "uxRemarks", "Accepted")
-        Assert.Equal("Select record to submit.", Browser.Alerts(browser.Press(second, "uxSave", "uxRemarks", "Accepted again"))(0))
+        Assert.Equal({"Select record to submit."}, Browser.Alerts(browser.Press(second, "uxSave", "uxRemarks", "Accepted again")))
     End Sub
 
 End Class

@@ -13,13 +13,13 @@ Namespace Pelravia.WebLibrary
         End Enum
 
         ''' <summary>
-        ''' Registers the message as a startup script of the current page. Several calls in one
-        ''' request each get their own script, shown in the order of the calls. An alert looks the
-        ''' same for either message type.
+        ''' Registers the message as a startup script of the current page, under one key for the
+        ''' type: the first call in a request is the message shown, and later calls in the same
+        ''' request add nothing. An alert looks the same for either message type.
         ''' </summary>
         Public Shared Sub Show(ByVal message As String, Optional ByVal messageType As eMessageType = eMessageType.Information)
             Dim page As Page = CType(HttpContext.Current.Handler, Page)
-            page.ClientScript.RegisterStartupScript(GetType(MessageBox), Guid.NewGuid().ToString(), "alert(" & HttpUtility.JavaScriptStringEncode(message, True) & ");", True)
+            page.ClientScript.RegisterStartupScript(GetType(MessageBox), "MessageBox", "alert(" & HttpUtility.JavaScriptStringEncode(message, True) & ");", True)
         End Sub
 
     End Class
