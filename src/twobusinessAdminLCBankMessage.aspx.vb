@@ -155,6 +155,7 @@ Partial Class LCBankMessage
 
                     If (intValue = 1) Then
                         MessageBox.Show("Select record to submit.", MessageBox.eMessageType.Warning)
+                        Exit Sub
                     End If
                     MessageBox.Show("Record saved successfully.")
                     'So reset the other group of controls to idle state
@@ -316,6 +317,7 @@ Partial Class LCBankMessage
 
                     If (intValue = 1) Then
                         MessageBox.Show("Select record to submit.", MessageBox.eMessageType.Warning)
+                        Exit Sub
                     End If
                     MessageBox.Show("Record saved successfully.")
                     'So reset the other group of controls to idle state
@@ -415,6 +417,7 @@ Partial Class LCBankMessage
 
                     If (intValue = 1) Then
                         MessageBox.Show("Select record to submit.", MessageBox.eMessageType.Warning)
+                        Exit Sub
                     End If
                     MessageBox.Show("Record saved successfully.")
                     'So reset the other group of controls to idle state

@@ -45,14 +45,6 @@ Public Class AnswerTests
         Assert.Equal("101", Browser.Text(page, "uxSystemId"))
     End Sub
 
-    <Fact>
-    Public Sub AnApplicationAnsweredMeanwhileIsNotSavedAgain()
-        Dim first As String = browser.Open("?id=101")
-        Dim second As String = browser.Open("?id=101")
-        browser.Press(first, "uxSave", "uxRemarks", "Accepted")
-        Assert.Equal({"Select record to submit."}, Browser.Alerts(browser.Press(second, "uxSave", "uxRemarks", "Accepted again")))
-    End Sub
-
 End Class
 
 ''' <summary>An org with no application awaiting the bank, on a server of its own.</summary>
@@ -72,6 +64,32 @@ Public Class NoRecordTests
         Next
         Dim page As String = browser.Press(browser.Open("?bgid=301"), "uxBgSave", "uxBGRemarks", "Approved")
         Assert.Equal({"Their is no record to save."}, Browser.Alerts(page))
+    End Sub
+
+End Class
+
+''' <summary>Two tabs on the same applications, on a server of its own.</summary>
+Public Class AnsweredMeanwhileTests
+    Implements IClassFixture(Of Server)
+
+    Private ReadOnly browser As Browser
+
+    Public Sub New(ByVal server As Server)
+        browser = New Browser(server)
+    End Sub
+
+    <Fact>
+    Public Sub AnApplicationAnsweredMeanwhileIsNotSavedAgainAndKeepsTheForm()
+        ' Query, save button, system id and remarks of each product.
+        For Each product As String() In {({"?id=101", "uxSave", "uxSystemId", "uxRemarks"}), ({"?sgid=201", "uxSGSave", "uxSGSystemId", "uxSGRemarks"}), ({"?bgid=301", "uxBgSave", "uxBgSystemId", "uxBGRemarks"})}
+            Dim first As String = browser.Open(product(0))
+            Dim second As String = browser.Open(product(0))
+            browser.Press(first, product(1), product(3), "Accepted")
+            Dim page As String = browser.Press(second, product(1), product(3), "Accepted again")
+            Assert.Equal({"Select record to submit."}, Browser.Alerts(page))
+            Assert.Equal(product(0).Split("="c)(1), Browser.Text(page, product(2)))
+            Assert.Equal("Accepted again", Browser.Text(page, product(3)))
+        Next
     End Sub
 
 End Class
