@@ -3,6 +3,9 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text.RegularExpressions
 
+' Each server compiles the application into the same temporary folder, so the servers run one at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>The web server stand-in serving src/ on a free loopback port, with data of its own.</summary>
 Public Class Server
     Implements IDisposable
