@@ -1,5 +1,4 @@
 Imports System.Web.Mail
-Imports System.Text
 Imports System.Web.UI.WebControls
 Imports System.Web.UI
 
@@ -83,7 +82,6 @@ Partial Class LCBankMessage
         'To get the details on the View
         Dim objLCDetails As DataSet
         Dim objDataRow As DataRow
-        Dim objRecord As StringBuilder
 
         Dim objRequestClient = New RequestClient()
 
@@ -212,9 +210,7 @@ Partial Class LCBankMessage
         'To get the details on the View
         Dim objSGDetails As DataSet
         Dim objDataRow As DataRow
-        Dim objRecord As StringBuilder
         Dim objRequestClient As RequestClient
-        objRecord = New StringBuilder()
         Try
             objRequestClient = New RequestClient()
             objSGDetails = objRequestClient.Load_SGDetails(SGId, SessionHelper.SelectedAccountOrgElementId)
@@ -444,9 +440,7 @@ Partial Class LCBankMessage
         'To get the details on the View
         Dim objBGDetails As DataSet
         Dim objDataRow As DataRow
-        Dim objRecord As StringBuilder
         Dim objRequestClient As RequestClient
-        objRecord = New StringBuilder()
         Try
             objRequestClient = New RequestClient()
             objBGDetails = objRequestClient.Load_BGDetails(BGId, SessionHelper.SelectedAccountOrgElementId)
