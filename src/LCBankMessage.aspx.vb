@@ -33,42 +33,40 @@ Partial Class LCBankMessage
             Me.uxTradeFinanceSGGrid.SGStatus = "3"
             Me.uxTradeFinanceBGGrid.BGStatus = "3"
             If Not IsPostBack Then
-                If Not IsPostBack Then
-                    If Request.QueryString("IsImport") IsNot Nothing Then
-                        ' The raw query string value is kept in session. Only the value "0"
-                        ' changes this page's layout below.
-                        Session.Add("IsImport", Request.QueryString("IsImport"))
-                        If Request.QueryString("IsImport") = "0" Then
-                            Me.uxTitle.Text = String.Format("{0} Export Letter Of Credit", Me.uxTitle.Text)
-                            ' In export mode all three radio buttons are hidden, so the user
-                            ' cannot switch views. The view then depends only on the query string.
-                            Me.uxSG.Visible = False
-                            Me.uxBG.Visible = False
-                            Me.uxLC.Visible = False
-                        End If
+                If Request.QueryString("IsImport") IsNot Nothing Then
+                    ' The raw query string value is kept in session. Only the value "0"
+                    ' changes this page's layout below.
+                    Session.Add("IsImport", Request.QueryString("IsImport"))
+                    If Request.QueryString("IsImport") = "0" Then
+                        Me.uxTitle.Text = String.Format("{0} Export Letter Of Credit", Me.uxTitle.Text)
+                        ' In export mode all three radio buttons are hidden, so the user
+                        ' cannot switch views. The view then depends only on the query string.
+                        Me.uxSG.Visible = False
+                        Me.uxBG.Visible = False
+                        Me.uxLC.Visible = False
                     End If
-                    ' Only one application is loaded per request. The checks run in the order
-                    ' sgid, id, bgid, so if several are present, sgid wins and id beats bgid.
-                    If Request.QueryString("sgid") IsNot Nothing Then
-                        Me.LoadSGDetails(Request.QueryString("sgid"))
-                        Me.uxSG.Checked = True
-                        Me.uxBankMessageMultiview.SetActiveView(Me.uxSGBankMessageView)
-                    ElseIf Request.QueryString("id") IsNot Nothing Then
-                        Me.LoadLcDetails(Request.QueryString("id"))
-                        Me.uxLC.Checked = True
-                        Me.uxBankMessageMultiview.SetActiveView(Me.uxLCBankMessageView)
-                    ElseIf Request.QueryString("bgid") IsNot Nothing Then
-                        Me.LoadBGDetails(Request.QueryString("bgid"))
-                        Me.uxBG.Checked = True
-                        Me.uxBankMessageMultiview.SetActiveView(Me.uxBgBankMessageView)
-                    Else
+                End If
+                ' Only one application is loaded per request. The checks run in the order
+                ' sgid, id, bgid, so if several are present, sgid wins and id beats bgid.
+                If Request.QueryString("sgid") IsNot Nothing Then
+                    Me.LoadSGDetails(Request.QueryString("sgid"))
+                    Me.uxSG.Checked = True
+                    Me.uxBankMessageMultiview.SetActiveView(Me.uxSGBankMessageView)
+                ElseIf Request.QueryString("id") IsNot Nothing Then
+                    Me.LoadLcDetails(Request.QueryString("id"))
+                    Me.uxLC.Checked = True
+                    Me.uxBankMessageMultiview.SetActiveView(Me.uxLCBankMessageView)
+                ElseIf Request.QueryString("bgid") IsNot Nothing Then
+                    Me.LoadBGDetails(Request.QueryString("bgid"))
+                    Me.uxBG.Checked = True
+                    Me.uxBankMessageMultiview.SetActiveView(Me.uxBgBankMessageView)
+                Else
 
-                        ' With no id in the query string, the LC view is shown but no details are
-                        ' loaded. This branch does not enable uxSave, since only LoadLcDetails
-                        ' does that.
-                        Me.uxLC.Checked = True
-                        Me.uxBankMessageMultiview.SetActiveView(Me.uxLCBankMessageView)
-                    End If
+                    ' With no id in the query string, the LC view is shown but no details are
+                    ' loaded. This branch does not enable uxSave, since only LoadLcDetails
+                    ' does that.
+                    Me.uxLC.Checked = True
+                    Me.uxBankMessageMultiview.SetActiveView(Me.uxLCBankMessageView)
                 End If
             End If
         Catch ex As Exception
