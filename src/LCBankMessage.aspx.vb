@@ -306,8 +306,8 @@ Partial Class LCBankMessage
 
                 ' Whitespace-only remarks are rejected. The untrimmed text is saved.
                 If Not (Me.uxSGRemarks.Text.Trim = "") Then
-                    Dim ReqServiceLc As New RequestClient()
-                    intValue = ReqServiceLc.SaveSGBankMessage(Request.QueryString("sgid"), Me.uxSGIsAccepted.Checked, Me.uxSGRemarks.Text, SessionHelper.User.UserId, Me.uxSGSystemId.Text.Trim(), SessionHelper.SelectedAccountOrgElementId)
+                    Dim ReqServiceSg As New RequestClient()
+                    intValue = ReqServiceSg.SaveSGBankMessage(Request.QueryString("sgid"), Me.uxSGIsAccepted.Checked, Me.uxSGRemarks.Text, SessionHelper.User.UserId, Me.uxSGSystemId.Text.Trim(), SessionHelper.SelectedAccountOrgElementId)
 
                     If (intValue = 1) Then
                         MessageBox.Show("Select record to submit.", MessageBox.eMessageType.Warning)
@@ -406,8 +406,8 @@ Partial Class LCBankMessage
 
                 ' Whitespace-only remarks are rejected. The untrimmed text is saved.
                 If Not (Me.uxBGRemarks.Text.Trim = "") Then
-                    Dim ReqServiceLc As New RequestClient()
-                    intValue = ReqServiceLc.SaveBGBankMessage(Request.QueryString("bgid"), Me.uxBGIsAccepted.Checked, Me.uxBGRemarks.Text, SessionHelper.User.UserId, Me.uxBgSystemId.Text.Trim(), SessionHelper.SelectedAccountOrgElementId)
+                    Dim ReqServiceBg As New RequestClient()
+                    intValue = ReqServiceBg.SaveBGBankMessage(Request.QueryString("bgid"), Me.uxBGIsAccepted.Checked, Me.uxBGRemarks.Text, SessionHelper.User.UserId, Me.uxBgSystemId.Text.Trim(), SessionHelper.SelectedAccountOrgElementId)
 
                     If (intValue = 1) Then
                         MessageBox.Show("Select record to submit.", MessageBox.eMessageType.Warning)
